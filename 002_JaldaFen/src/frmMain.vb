@@ -42,6 +42,8 @@ Public Class frmMain
         Dim i As Integer
         'defaults to local exercises, change to online when server is ready
         Dim setupReader As New INIReader(Directory.GetCurrentDirectory & "\setupfileselection.ini")
+        ' The runtime's install folder, which VR entries need; a text holding "Unable" leaves them out.
+        sURInstDir = reg.ReadValue("HKEY_LOCAL_MACHINE\SOFTWARE\Unreal Technology\Installed Apps\UE2Runtime", "Folder")
         LoadTraining(setupReader.ReadString("SetupFile", "type", "local"), setupReader.ReadString("SetupFile", "location", ""))
 
         Dim sTempGroup As String
@@ -308,8 +310,9 @@ Public Class frmMain
     End Sub
 
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
-        Dim about As CRTWPFUtil.NIOSHAboutDialog = New CRTWPFUtil.NIOSHAboutDialog(My.Application.Info.ProductName, My.Application.Info.Version.ToString)
-        about.WindowStartupLocation = System.Windows.WindowStartupLocation.CenterScreen
+        ' AboutBox shows the product name and version from My.Application.Info itself.
+        Dim about As AboutBox = New AboutBox()
+        about.StartPosition = FormStartPosition.CenterScreen
         about.ShowDialog()
     End Sub
 
@@ -459,7 +462,7 @@ Public Class frmMain
 
         'get curiculum file here
         If sSetupType = "local" Then
-            sURLPath = Directory.GetCurrentDirectory & "\"
+            sURLPath = Directory.GetCurrentDirectory & Path.DirectorySeparatorChar
             sINIFileName = "onlinetraining\exerciseslocal"
         Else
             Try
@@ -501,12 +504,12 @@ Public Class frmMain
                     PrimaryURLWriter.Close()
                 Catch x As Exception
                     sINIFileName = "onlinetraining\exerciseslocal"
-                    sURLPath = Directory.GetCurrentDirectory & "\"
+                    sURLPath = Directory.GetCurrentDirectory & Path.DirectorySeparatorChar
                     MsgBox("Problem with online setup file (" & sINIFileName & ") - using local setup files...")
                 End Try
             Catch ex As Exception
                 MsgBox("No online setup file found - using local setup files...")
-                sURLPath = Directory.GetCurrentDirectory & "\"
+                sURLPath = Directory.GetCurrentDirectory & Path.DirectorySeparatorChar
                 sINIFileName = "onlinetraining\exerciseslocal"
             End Try
         End If
@@ -560,9 +563,9 @@ Public Class frmMain
                                 UltraExplorerBar1.Groups.Item(groupName).Items.Add("URL" & CStr(i), CStr(sURLTitle))
                                 UltraExplorerBar1.Groups.Item(groupName).Items("URL" & CStr(i)).Tag = sURL
                                 If iniReader.ReadString(strSectionName, "URL" & i & " Icon", "") <> "" Then
-                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & CStr(i)).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Directory.GetCurrentDirectory & "\" & iniReader.ReadString(strSectionName, "URL" & i & " Icon", ""))
+                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & CStr(i)).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Path.Combine(Directory.GetCurrentDirectory, iniReader.ReadString(strSectionName, "URL" & i & " Icon", "")))
                                 Else
-                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & CStr(i)).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Directory.GetCurrentDirectory & "\iconplaceholder.png")
+                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & CStr(i)).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Path.Combine(Directory.GetCurrentDirectory, "iconplaceholder.png"))
                                 End If
                                 If iniReader.ReadString(strSectionName, "URL" & i & " Tab Icon", "") <> "" Then
                                     ' A per-item tab icon wins over the group icon. With neither
@@ -611,9 +614,9 @@ Public Class frmMain
                                         UltraExplorerBar1.Groups.Item(groupName).Items("UREX" & CStr(i)).Tag = "vr^" + sURMapDir + "^" + sURMapName
 
                                         If iniReader.ReadString(strSectionName, "VR" & i & " Icon", "") <> "" Then
-                                            UltraExplorerBar1.Groups.Item(groupName).Items("UREX" & CStr(i)).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Directory.GetCurrentDirectory & "\" & iniReader.ReadString(strSectionName, "VR" & i & " Icon", ""))
+                                            UltraExplorerBar1.Groups.Item(groupName).Items("UREX" & CStr(i)).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Path.Combine(Directory.GetCurrentDirectory, iniReader.ReadString(strSectionName, "VR" & i & " Icon", "")))
                                         Else
-                                            UltraExplorerBar1.Groups.Item(groupName).Items("UREX" & CStr(i)).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Directory.GetCurrentDirectory & "\iconplaceholder.png")
+                                            UltraExplorerBar1.Groups.Item(groupName).Items("UREX" & CStr(i)).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Path.Combine(Directory.GetCurrentDirectory, "iconplaceholder.png"))
                                         End If
                                     End If
                                 End If
@@ -625,9 +628,9 @@ Public Class frmMain
                                 UltraExplorerBar1.Groups.Item(groupName).Items.Add("ESCAPE" & CStr(i), iniReader.ReadString(strSectionName, "ESCAPE" & i & " Title", "Escape Training"))
                                 UltraExplorerBar1.Groups.Item(groupName).Items("ESCAPE" & CStr(i)).Tag = "escape^"
                                 If iniReader.ReadString(strSectionName, "ESCAPE" & i & " Icon", "") <> "" Then
-                                    UltraExplorerBar1.Groups.Item(groupName).Items("ESCAPE" & CStr(i)).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Directory.GetCurrentDirectory & "\" & iniReader.ReadString(strSectionName, "ESCAPE" & i & " Icon", ""))
+                                    UltraExplorerBar1.Groups.Item(groupName).Items("ESCAPE" & CStr(i)).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Path.Combine(Directory.GetCurrentDirectory, iniReader.ReadString(strSectionName, "ESCAPE" & i & " Icon", "")))
                                 Else
-                                    UltraExplorerBar1.Groups.Item(groupName).Items("ESCAPE" & CStr(i)).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Directory.GetCurrentDirectory & "\iconplaceholder.png")
+                                    UltraExplorerBar1.Groups.Item(groupName).Items("ESCAPE" & CStr(i)).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Path.Combine(Directory.GetCurrentDirectory, "iconplaceholder.png"))
                                 End If
                             Else
                                 Exit Do
