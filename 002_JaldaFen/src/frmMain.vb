@@ -153,7 +153,7 @@ Public Class frmMain
             If Not File.Exists(arrscene(1) + arrscene(2)) Then
                 MsgBox(String.Format("Invalid Scenario.\nFile: {0} {1} does not exist!", arrscene(1), arrscene(2)))
             Else
-                sURcommand = sURInstDir & "\System\UE2Runtime.exe "
+                sURcommand = sURInstDir & "\System\UE2Runtime.exe"
                 myProcess.StartInfo.FileName = sURcommand
                 ' Quoting the path keeps one that contains spaces as a single argument.
                 myProcess.StartInfo.Arguments = """" + arrscene(1) + arrscene(2) + """"
@@ -344,7 +344,7 @@ Public Class frmMain
         End If
     End Sub
 
-    Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub OpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem.Click
         frmOpen.Show()
     End Sub
 

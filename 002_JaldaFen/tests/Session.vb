@@ -76,20 +76,23 @@ Public Class Session
     End Function
 
     ''' <summary>
-    ''' Runs action while closing each message box or dialog that it opens; returns the captions and
+    ''' Runs action while closing each message box that it opens, and each other dialog unless
+    ''' onDialog answers it (a dialog still open after that is closed); returns the captions and
     ''' texts of the message boxes.
     ''' </summary>
     Public Shared Function Answering(ByVal action As Action, Optional ByVal onDialog As Action(Of Form) = Nothing) As List(Of String)
         Dim seen As New List(Of String)
+        Dim answered As New HashSet(Of Form)
         Dim timer As New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
                                    For Each open As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                                       If open.Modal Then
-                                           If open.GetType().Name = "MessageBoxForm" Then
-                                               seen.Add(open.Text & ": " & String.Join(" ", open.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(f) f.FieldType Is GetType(String)).Select(Function(f) f.GetValue(open))))
-                                           ElseIf onDialog IsNot Nothing Then
-                                               onDialog(open)
-                                           End If
+                                       If Not open.Modal Then
+                                       ElseIf open.GetType().Name = "MessageBoxForm" Then
+                                           seen.Add(open.Text & ": " & String.Join(" ", open.GetType().GetFields(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(f) f.FieldType Is GetType(String)).Select(Function(f) f.GetValue(open))))
+                                           open.Close()
+                                       ElseIf onDialog IsNot Nothing AndAlso answered.Add(open) Then
+                                           onDialog(open)
+                                       Else
                                            open.Close()
                                        End If
                                    Next
@@ -124,4 +127,9 @@ Public Class Session
         Bar(main).Controls.Cast(Of Control).OfType(Of Button).Single(Function(b) b.Text = sText).PerformClick()
         Application.DoEvents()
     End Sub
+
+    ''' <summary>The close buttons in the tab control's header row.</summary>
+    Public Shared Function CloseButtons(ByVal main As frmMain) As Button()
+        Return Find(Of FlowLayoutPanel)(Tabs(main)).Controls.OfType(Of Button).Where(Function(b) b.Text = "x").ToArray()
+    End Function
 End Class
