@@ -40,7 +40,7 @@ Public Class MenuTests
                                                   files.BeginInvoke(New MethodInvoker(AddressOf files.Controls.OfType(Of Button).Single(Function(b) b.Text = "Open").PerformClick))
                                               End Sub))
                        Assert.Equal(sPage, dialog.ComboBox1.Text)
-                       Assert.Equal("Tab contains a Training Exercise", Answering(Sub() dialog.bOk.PerformClick()).Single().Split(":"c)(0))
+                       Assert.Equal("Tab contains a Training Exercise", Caption(Answering(Sub() dialog.bOk.PerformClick())))
                        Assert.Equal(3, control.Tabs.Count)
 
                        main.OpenToolStripMenuItem.PerformClick()
@@ -66,7 +66,7 @@ Public Class MenuTests
                                                   Sub() main.NIOSHMiningWebsiteToolStripMenuItem.PerformClick()}
                        For Each action As Action In actions
                            roof.Selected = True
-                           Assert.Equal("Tab contains a Training Exercise", Answering(action).Single().Split(":"c)(0))
+                           Assert.Equal("Tab contains a Training Exercise", Caption(Answering(action)))
                            Assert.Equal("type^normal^id^", control.SelectedTab.Appearance.FontData.Tag)
                        Next
                        Assert.Equal(2 + actions.Length, control.Tabs.Count)

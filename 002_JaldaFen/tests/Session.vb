@@ -105,6 +105,11 @@ Public Class Session
         Return seen
     End Function
 
+    ''' <summary>The caption of the one message box in messages.</summary>
+    Public Shared Function Caption(ByVal messages As List(Of String)) As String
+        Return messages.Single().Split(":"c)(0)
+    End Function
+
     Public Shared Function Find(Of T As Control)(ByVal parent As Control) As T
         For Each child As Control In parent.Controls
             If TypeOf child Is T Then Return CType(child, T)

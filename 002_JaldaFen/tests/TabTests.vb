@@ -4,10 +4,6 @@ Imports Infragistics.Win.UltraWinTabControl
 Public Class TabTests
     Inherits Session
 
-    Private Shared Function Caption(ByVal messages As List(Of String)) As String
-        Return messages.Single().Split(":"c)(0)
-    End Function
-
     <Fact>
     Public Sub ExplorerBarItemsReplaceTheCurrentPageOrOpenALockedTabThatCloseButtonsClose()
         OnUiThread(Sub()
