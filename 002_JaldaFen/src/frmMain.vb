@@ -487,7 +487,7 @@ Public Class frmMain
                 My.Computer.FileSystem.WriteAllText(Directory.GetCurrentDirectory & "\onlinetraining\temp.txt", strHTML, False)
                 sINIFileName = "onlinetraining\exercisesonline"
                 ' Online entries are used exactly as written, while local entries are prefixed
-                ' with the current directory and a trailing backslash.
+                ' with the current directory and a trailing separator.
                 sURLPath = ""
                 Try
                     Dim PrimaryURLWriter As StreamWriter
