@@ -171,7 +171,7 @@ namespace ObvaLor {
         private void IndexNode(HelpNode node) {
             try {
                 string path = Path.Combine(Path.GetDirectoryName(_tocPath), node.ID);
-                using (FileStream file = new FileStream(path, FileMode.Open)) {
+                using (FileStream file = new FileStream(path, FileMode.Open, FileAccess.Read)) {
                     XmlDocument doc = new XmlDocument();
                     doc.XmlResolver = null;
                     doc.Load(file);

@@ -92,6 +92,15 @@ namespace ObvaLor.Tests {
         }
 
         [Fact]
+        public void APageThatCanOnlyBeReadIsIndexed() {
+            // Root may write to read-only files, so the page is held open by a reader that
+            // shares it for reading only: it can then be opened to read, not to write.
+            using (new FileStream(Path.Combine(_dir, "gas.html"), FileMode.Open, FileAccess.Read, FileShare.Read)) {
+                Assert.Equal("gas.html=2", Found(Load(), "gas"));
+            }
+        }
+
+        [Fact]
         public void FindNodeFindsANestedTopicAndNullForAnUnknownId() {
             HTMLHelp help = Load();
             Assert.Equal("Broken", help.FindNode("broken.html").Title);
