@@ -569,10 +569,12 @@ Public Class frmMain
                                 End If
                                 If iniReader.ReadString(strSectionName, "URL" & i & " Tab Icon", "") <> "" Then
                                     ' A per-item tab icon wins over the group icon. With neither
-                                    ' set, no icon pair is appended.
+                                    ' set, the icon pair is appended empty.
                                     UltraExplorerBar1.Groups.Item(groupName).Items("URL" & CStr(i)).Tag += "^icon^" & iniReader.ReadString(strSectionName, "URL" & i & " Tab Icon", "").ToString
                                 ElseIf sTabIcon <> "" Then
                                     UltraExplorerBar1.Groups.Item(groupName).Items("URL" & CStr(i)).Tag += "^icon^" & sTabIcon
+                                Else
+                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & CStr(i)).Tag += "^icon^"
                                 End If
                                 ' Only "true", in any case, locks the tab. Any other value, or no
                                 ' value, gives a normal tab.
@@ -906,10 +908,10 @@ Public Class frmMain
                     UltraTabControl1.SelectedTab.Appearance.ImageVAlign = Infragistics.Win.VAlign.Middle
                     UltraTabControl1.SelectedTab.EnsureTabInView()
                     UltraTabControl1.EndUpdate()
-                    newtab.Appearance.FontData.Tag = "type^normal^id^" & strID
-                    If strAllowRefresh <> "true" Then
-                        newtab.Appearance.FontData.Tag += "^allowrefresh^" & strAllowRefresh
-                    End If
+                End If
+                UltraTabControl1.SelectedTab.Appearance.FontData.Tag = "type^normal^id^" & strID
+                If strAllowRefresh <> "true" Then
+                    UltraTabControl1.SelectedTab.Appearance.FontData.Tag += "^allowrefresh^" & strAllowRefresh
                 End If
             End If
         End If
