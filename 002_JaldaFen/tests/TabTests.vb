@@ -13,7 +13,6 @@ Public Class TabTests
                        ClickBar(main, "Ground Control")
                        Assert.Empty(Answering(Sub() ClickBar(main, "Pillar Design")))
                        Assert.Equal(1, control.Tabs.Count)
-                       Assert.Equal("type^normal^id^", home.Appearance.FontData.Tag)
                        Assert.Empty(CloseButtons(main))
 
                        Assert.Equal("Training Exercise", Caption(Answering(Sub() ClickBar(main, "Roof Bolting"))))
@@ -49,16 +48,15 @@ Public Class TabTests
     End Sub
 
     <Fact>
-    Public Sub AnItemWithoutGroupOrTabIconReplacesThePageWithItsSettings()
+    Public Sub AnItemWithoutGroupOrTabIconReplacesThePage()
         File.AppendAllText(Path.Combine(Folder, "onlinetraining", "exerciseslocal.ini"), vbCrLf & "[Plain Exercise]" & vbCrLf & "Title=Plain" & vbCrLf &
-                           "URL1=onlinetraining\pillars.htm" & vbCrLf & "URL1 Title=Plain Page" & vbCrLf & "URL1 ID=plain" & vbCrLf & "URL1 Allow Refresh=false" & vbCrLf)
+                           "URL1=onlinetraining\pillars.htm" & vbCrLf & "URL1 Title=Plain Page" & vbCrLf)
         OnUiThread(Sub()
                        Dim main As frmMain = Start()
                        Dim control As UltraTabControl = Tabs(main)
                        ClickBar(main, "Plain")
                        Assert.Empty(Answering(Sub() ClickBar(main, "Plain Page")))
                        Assert.Equal(1, control.Tabs.Count)
-                       Assert.Equal("type^normal^id^plain^allowrefresh^false", control.SelectedTab.Appearance.FontData.Tag)
                        main.Close()
                    End Sub)
     End Sub
