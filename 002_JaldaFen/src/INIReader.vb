@@ -35,7 +35,7 @@ Public Class INIReader
         If iLine >= 0 Then
             lines(iLine) = sKey & "=" & sValue
         Else
-            Dim iSection As Integer = lines.FindIndex(Function(l) SectionName(l) IsNot Nothing AndAlso String.Equals(SectionName(l), sSection, StringComparison.OrdinalIgnoreCase))
+            Dim iSection As Integer = lines.FindIndex(Function(l) String.Equals(SectionName(l), sSection, StringComparison.OrdinalIgnoreCase))
             If iSection < 0 Then
                 lines.Add("[" & sSection & "]")
                 lines.Add(sKey & "=" & sValue)
