@@ -65,10 +65,10 @@ Partial Class frmMain
         Me.FullToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HistoryToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.BackToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.FrowardToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ForwardToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HomePageToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.NToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.BrowserHelpToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.NIOSHMiningWebsiteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AboutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip()
@@ -358,7 +358,7 @@ Partial Class frmMain
         '
         'HistoryToolStripMenuItem
         '
-        Me.HistoryToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BackToolStripMenuItem, Me.FrowardToolStripMenuItem, Me.HomePageToolStripMenuItem})
+        Me.HistoryToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BackToolStripMenuItem, Me.ForwardToolStripMenuItem, Me.HomePageToolStripMenuItem})
         Me.HistoryToolStripMenuItem.Name = "HistoryToolStripMenuItem"
         Me.HistoryToolStripMenuItem.Size = New System.Drawing.Size(57, 20)
         Me.HistoryToolStripMenuItem.Text = "History"
@@ -371,13 +371,13 @@ Partial Class frmMain
         Me.BackToolStripMenuItem.Size = New System.Drawing.Size(175, 22)
         Me.BackToolStripMenuItem.Text = "Back"
         '
-        'FrowardToolStripMenuItem
+        'ForwardToolStripMenuItem
         '
-        Me.FrowardToolStripMenuItem.Image = CType(resources.GetObject("FrowardToolStripMenuItem.Image"), System.Drawing.Image)
-        Me.FrowardToolStripMenuItem.Name = "FrowardToolStripMenuItem"
-        Me.FrowardToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.Right), System.Windows.Forms.Keys)
-        Me.FrowardToolStripMenuItem.Size = New System.Drawing.Size(175, 22)
-        Me.FrowardToolStripMenuItem.Text = "Forward"
+        Me.ForwardToolStripMenuItem.Image = CType(resources.GetObject("ForwardToolStripMenuItem.Image"), System.Drawing.Image)
+        Me.ForwardToolStripMenuItem.Name = "ForwardToolStripMenuItem"
+        Me.ForwardToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Alt Or System.Windows.Forms.Keys.Right), System.Windows.Forms.Keys)
+        Me.ForwardToolStripMenuItem.Size = New System.Drawing.Size(175, 22)
+        Me.ForwardToolStripMenuItem.Text = "Forward"
         '
         'HomePageToolStripMenuItem
         '
@@ -389,20 +389,20 @@ Partial Class frmMain
         '
         'HelpToolStripMenuItem
         '
-        Me.HelpToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.NToolStripMenuItem, Me.NIOSHMiningWebsiteToolStripMenuItem, Me.AboutToolStripMenuItem})
+        Me.HelpToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.BrowserHelpToolStripMenuItem, Me.NIOSHMiningWebsiteToolStripMenuItem, Me.AboutToolStripMenuItem})
         Me.HelpToolStripMenuItem.Name = "HelpToolStripMenuItem"
         Me.HelpToolStripMenuItem.Size = New System.Drawing.Size(44, 20)
         Me.HelpToolStripMenuItem.Text = "&Help"
         '
-        'NToolStripMenuItem
+        'BrowserHelpToolStripMenuItem
         '
-        Me.NToolStripMenuItem.Enabled = False
-        Me.NToolStripMenuItem.Image = Global.JaldaFen.My.Resources.Resources.help
-        Me.NToolStripMenuItem.Name = "NToolStripMenuItem"
-        Me.NToolStripMenuItem.ShortcutKeys = System.Windows.Forms.Keys.F1
-        Me.NToolStripMenuItem.Size = New System.Drawing.Size(245, 22)
-        Me.NToolStripMenuItem.Text = "Fabrikam Mining Training &Help"
-        Me.NToolStripMenuItem.Visible = False
+        Me.BrowserHelpToolStripMenuItem.Enabled = False
+        Me.BrowserHelpToolStripMenuItem.Image = Global.JaldaFen.My.Resources.Resources.help
+        Me.BrowserHelpToolStripMenuItem.Name = "BrowserHelpToolStripMenuItem"
+        Me.BrowserHelpToolStripMenuItem.ShortcutKeys = System.Windows.Forms.Keys.F1
+        Me.BrowserHelpToolStripMenuItem.Size = New System.Drawing.Size(245, 22)
+        Me.BrowserHelpToolStripMenuItem.Text = "Fabrikam Mining Training &Help"
+        Me.BrowserHelpToolStripMenuItem.Visible = False
         '
         'NIOSHMiningWebsiteToolStripMenuItem
         '
@@ -792,7 +792,7 @@ Partial Class frmMain
     Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents StopToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents RefreshToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents NToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents BrowserHelpToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents TextSizeToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LargestToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents LargerToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
@@ -806,7 +806,7 @@ Partial Class frmMain
     Friend WithEvents ToolStripContainer2 As System.Windows.Forms.ToolStripContainer
     Friend WithEvents HistoryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BackToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents FrowardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ForwardToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents HomePageToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents NIOSHMiningWebsiteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents BottomToolStripPanel As System.Windows.Forms.ToolStripPanel

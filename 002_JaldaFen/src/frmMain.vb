@@ -262,7 +262,7 @@ Public Class frmMain
         AddTab(sHomePageURL, UltraTabControl1, sHomePageIcon, "normal")
     End Sub
 
-    Private Sub FrowardToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles FrowardToolStripMenuItem.Click
+    Private Sub ForwardToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ForwardToolStripMenuItem.Click
         If TypeOf UltraTabControl1.SelectedTab.Tag Is CustomBrowser Then
             Dim b As CustomBrowser = UltraTabControl1.SelectedTab.Tag
             b.GoForward()
@@ -440,7 +440,7 @@ Public Class frmMain
         SmallestToolStripMenuItem.CheckState = CheckState.Indeterminate
     End Sub
 
-    Private Sub NToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NToolStripMenuItem.Click
+    Private Sub BrowserHelpToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BrowserHelpToolStripMenuItem.Click
         System.Diagnostics.Process.Start(Directory.GetCurrentDirectory & "\JaldaFenBrowserHelp.chm")
     End Sub
 
@@ -943,7 +943,7 @@ Public Class frmMain
             bBack.Enabled = b.CanGoBack
             bForward.Enabled = b.CanGoForward
             BackToolStripMenuItem.Enabled = b.CanGoBack
-            FrowardToolStripMenuItem.Enabled = b.CanGoForward
+            ForwardToolStripMenuItem.Enabled = b.CanGoForward
         End If
     End Sub
 
@@ -965,7 +965,7 @@ Public Class frmMain
 #End Region
 
 
-#Region "CUstomer Browser Class"
+#Region "Custom Browser Class"
     ''' <summary>
     ''' This WebBrowser subclass reports titles, history and button states back to mainFrm, which
     ''' AddTab sets.
