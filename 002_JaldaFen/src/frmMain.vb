@@ -51,11 +51,11 @@ Public Class frmMain
         'load history 
         If My.Computer.FileSystem.FileExists(Directory.GetCurrentDirectory & "\browserhistory.ini") Then
             i = 1
-            Dim iniReader5 As New INIReader(Directory.GetCurrentDirectory & "\browserhistory.ini")
+            Dim historyReader As New INIReader(Directory.GetCurrentDirectory & "\browserhistory.ini")
             ' Reading stops at the first missing or empty URLn key. Each entry is inserted at the
             ' top, so the highest-numbered key ends up first in the drop-down.
-            Do While (iniReader5.ReadString("History", "URL" & i, "") <> "")
-                ToolStripComboBox1.Items.Insert(0, iniReader5.ReadString("History", "URL" & i, ""))
+            Do While (historyReader.ReadString("History", "URL" & i, "") <> "")
+                ToolStripComboBox1.Items.Insert(0, historyReader.ReadString("History", "URL" & i, ""))
                 i += 1
             Loop
         End If
@@ -547,8 +547,8 @@ Public Class frmMain
                         ' Path rules differ by key. The group Icon and "URLn Tab Icon" are used as
                         ' written. "URLn Icon", "VRn Icon" and "ESCAPEn Icon" are always read from
                         ' under the current directory. Home Page values get the sURLPath prefix.
-                        If iniReader.ReadString(strSectionName, "Icon", "").ToString <> "" Then
-                            sTabIcon = iniReader.ReadString(strSectionName, "Icon", "").ToString
+                        If iniReader.ReadString(strSectionName, "Icon", "") <> "" Then
+                            sTabIcon = iniReader.ReadString(strSectionName, "Icon", "")
                             UltraExplorerBar1.Groups.Item(groupName).Settings.AppearancesSmall.HeaderAppearance.Image = Image.FromFile(sTabIcon)
                         End If
                         i = 1
@@ -558,46 +558,46 @@ Public Class frmMain
                         ' gap such as a missing URL3 drops every later entry.
                         Do While (True)
                             If iniReader.ReadString(strSectionName, "URL" & i, "") <> "" Then
-                                Dim sURL As Object = sURLPath & iniReader.ReadString(strSectionName, "URL" & i, "")
-                                Dim sURLTitle As Object = iniReader.ReadString(strSectionName, "URL" & i & " Title", "Link")
-                                UltraExplorerBar1.Groups.Item(groupName).Items.Add("URL" & CStr(i), CStr(sURLTitle))
-                                UltraExplorerBar1.Groups.Item(groupName).Items("URL" & CStr(i)).Tag = sURL
+                                Dim sURL As String = sURLPath & iniReader.ReadString(strSectionName, "URL" & i, "")
+                                Dim sURLTitle As String = iniReader.ReadString(strSectionName, "URL" & i & " Title", "Link")
+                                UltraExplorerBar1.Groups.Item(groupName).Items.Add("URL" & i, sURLTitle)
+                                UltraExplorerBar1.Groups.Item(groupName).Items("URL" & i).Tag = sURL
                                 If iniReader.ReadString(strSectionName, "URL" & i & " Icon", "") <> "" Then
-                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & CStr(i)).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Path.Combine(Directory.GetCurrentDirectory, iniReader.ReadString(strSectionName, "URL" & i & " Icon", "")))
+                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & i).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Path.Combine(Directory.GetCurrentDirectory, iniReader.ReadString(strSectionName, "URL" & i & " Icon", "")))
                                 Else
-                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & CStr(i)).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Path.Combine(Directory.GetCurrentDirectory, "iconplaceholder.png"))
+                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & i).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Path.Combine(Directory.GetCurrentDirectory, "iconplaceholder.png"))
                                 End If
                                 If iniReader.ReadString(strSectionName, "URL" & i & " Tab Icon", "") <> "" Then
                                     ' A per-item tab icon wins over the group icon. With neither
                                     ' set, the icon pair is appended empty.
-                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & CStr(i)).Tag += "^icon^" & iniReader.ReadString(strSectionName, "URL" & i & " Tab Icon", "").ToString
+                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & i).Tag += "^icon^" & iniReader.ReadString(strSectionName, "URL" & i & " Tab Icon", "")
                                 ElseIf sTabIcon <> "" Then
-                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & CStr(i)).Tag += "^icon^" & sTabIcon
+                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & i).Tag += "^icon^" & sTabIcon
                                 Else
-                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & CStr(i)).Tag += "^icon^"
+                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & i).Tag += "^icon^"
                                 End If
                                 ' Only "true", in any case, locks the tab. Any other value, or no
                                 ' value, gives a normal tab.
                                 If iniReader.ReadString(strSectionName, "URL" & i & " Unique Tab", "") <> "" Then
                                     If iniReader.ReadString(strSectionName, "URL" & i & " Unique Tab", "").ToLower = "true" Then
-                                        UltraExplorerBar1.Groups.Item(groupName).Items("URL" & CStr(i)).Tag += "^tabtype^locked"
+                                        UltraExplorerBar1.Groups.Item(groupName).Items("URL" & i).Tag += "^tabtype^locked"
                                     Else
-                                        UltraExplorerBar1.Groups.Item(groupName).Items("URL" & CStr(i)).Tag += "^tabtype^normal"
+                                        UltraExplorerBar1.Groups.Item(groupName).Items("URL" & i).Tag += "^tabtype^normal"
                                     End If
                                 Else
-                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & CStr(i)).Tag += "^tabtype^normal"
+                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & i).Tag += "^tabtype^normal"
                                 End If
                                 If iniReader.ReadString(strSectionName, "URL" & i & " ID", "") <> "" Then
-                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & CStr(i)).Tag += "^id^" & iniReader.ReadString(strSectionName, "URL" & i & " ID", "").ToString
+                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & i).Tag += "^id^" & iniReader.ReadString(strSectionName, "URL" & i & " ID", "")
                                 Else
                                     ' The id and allowrefresh pairs are always appended, even when
                                     ' empty, so those pairs always appear in the tag.
-                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & CStr(i)).Tag += "^id^"
+                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & i).Tag += "^id^"
                                 End If
                                 If iniReader.ReadString(strSectionName, "URL" & i & " Allow Refresh", "") <> "" Then
-                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & CStr(i)).Tag += "^allowrefresh^" & iniReader.ReadString(strSectionName, "URL" & i & " Allow Refresh", "").ToString.ToLower
+                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & i).Tag += "^allowrefresh^" & iniReader.ReadString(strSectionName, "URL" & i & " Allow Refresh", "").ToLower
                                 Else
-                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & CStr(i)).Tag += "^allowrefresh^" & "true"
+                                    UltraExplorerBar1.Groups.Item(groupName).Items("URL" & i).Tag += "^allowrefresh^true"
                                 End If
 
                             ElseIf iniReader.ReadString(strSectionName, "VR" & i, "") <> "" Then
@@ -608,31 +608,31 @@ Public Class frmMain
                                         sURMapDir = iniReader.ReadString(strSectionName, "VR" & i & " Dir", "")
                                         ' The default directory ends in "\Maps\" because ItemClick
                                         ' joins directory and map name with no separator.
-                                        If sURMapDir = "" Then sURMapDir = sURInstDir & "\Maps\" & ""
+                                        If sURMapDir = "" Then sURMapDir = sURInstDir & "\Maps\"
 
                                         ' VR items are keyed "UREX" plus the index, apart from the
                                         ' "URL" keys.
-                                        UltraExplorerBar1.Groups.Item(groupName).Items.Add("UREX" & CStr(i), iniReader.ReadString(strSectionName, "VR" & i & " Title", "VR Exercise"))
-                                        UltraExplorerBar1.Groups.Item(groupName).Items("UREX" & CStr(i)).Tag = "vr^" + sURMapDir + "^" + sURMapName
+                                        UltraExplorerBar1.Groups.Item(groupName).Items.Add("UREX" & i, iniReader.ReadString(strSectionName, "VR" & i & " Title", "VR Exercise"))
+                                        UltraExplorerBar1.Groups.Item(groupName).Items("UREX" & i).Tag = "vr^" + sURMapDir + "^" + sURMapName
 
                                         If iniReader.ReadString(strSectionName, "VR" & i & " Icon", "") <> "" Then
-                                            UltraExplorerBar1.Groups.Item(groupName).Items("UREX" & CStr(i)).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Path.Combine(Directory.GetCurrentDirectory, iniReader.ReadString(strSectionName, "VR" & i & " Icon", "")))
+                                            UltraExplorerBar1.Groups.Item(groupName).Items("UREX" & i).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Path.Combine(Directory.GetCurrentDirectory, iniReader.ReadString(strSectionName, "VR" & i & " Icon", "")))
                                         Else
-                                            UltraExplorerBar1.Groups.Item(groupName).Items("UREX" & CStr(i)).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Path.Combine(Directory.GetCurrentDirectory, "iconplaceholder.png"))
+                                            UltraExplorerBar1.Groups.Item(groupName).Items("UREX" & i).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Path.Combine(Directory.GetCurrentDirectory, "iconplaceholder.png"))
                                         End If
                                     End If
                                 End If
                             ElseIf iniReader.ReadString(strSectionName, "SEP" & i, "") <> "" Then
                                 ' Any non-empty SEP value adds a separator; the value itself is
                                 ' not used.
-                                UltraExplorerBar1.Groups.Item(groupName).Items.Add("SEP" & CStr(i)).Settings.Style = Infragistics.Win.UltraWinExplorerBar.ItemStyle.Separator
+                                UltraExplorerBar1.Groups.Item(groupName).Items.Add("SEP" & i).Settings.Style = Infragistics.Win.UltraWinExplorerBar.ItemStyle.Separator
                             ElseIf iniReader.ReadString(strSectionName, "ESCAPE" & i, "") <> "" Then
-                                UltraExplorerBar1.Groups.Item(groupName).Items.Add("ESCAPE" & CStr(i), iniReader.ReadString(strSectionName, "ESCAPE" & i & " Title", "Escape Training"))
-                                UltraExplorerBar1.Groups.Item(groupName).Items("ESCAPE" & CStr(i)).Tag = "escape^"
+                                UltraExplorerBar1.Groups.Item(groupName).Items.Add("ESCAPE" & i, iniReader.ReadString(strSectionName, "ESCAPE" & i & " Title", "Escape Training"))
+                                UltraExplorerBar1.Groups.Item(groupName).Items("ESCAPE" & i).Tag = "escape^"
                                 If iniReader.ReadString(strSectionName, "ESCAPE" & i & " Icon", "") <> "" Then
-                                    UltraExplorerBar1.Groups.Item(groupName).Items("ESCAPE" & CStr(i)).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Path.Combine(Directory.GetCurrentDirectory, iniReader.ReadString(strSectionName, "ESCAPE" & i & " Icon", "")))
+                                    UltraExplorerBar1.Groups.Item(groupName).Items("ESCAPE" & i).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Path.Combine(Directory.GetCurrentDirectory, iniReader.ReadString(strSectionName, "ESCAPE" & i & " Icon", "")))
                                 Else
-                                    UltraExplorerBar1.Groups.Item(groupName).Items("ESCAPE" & CStr(i)).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Path.Combine(Directory.GetCurrentDirectory, "iconplaceholder.png"))
+                                    UltraExplorerBar1.Groups.Item(groupName).Items("ESCAPE" & i).Settings.AppearancesSmall.Appearance.Image = Image.FromFile(Path.Combine(Directory.GetCurrentDirectory, "iconplaceholder.png"))
                                 End If
                             Else
                                 Exit Do
@@ -795,7 +795,7 @@ Public Class frmMain
             For Each t In TabControl.Tabs
                 If TypeOf t.Tag Is CustomBrowser Then
                     Dim tempCustBrowser As CustomBrowser = CType(t.Tag, CustomBrowser)
-                    If tempCustBrowser.Url.AbsoluteUri.ToString.ToLower.Replace("file:///", "").Replace("file://", "").Replace("%20", "").Replace("/", "").Replace("\", "") = URL.ToLower.Replace("/", "").Replace("\", "").Replace(" ", "") Then
+                    If tempCustBrowser.Url.AbsoluteUri.ToLower.Replace("file:///", "").Replace("file://", "").Replace("%20", "").Replace("/", "").Replace("\", "") = URL.ToLower.Replace("/", "").Replace("\", "").Replace(" ", "") Then
                         t.Selected = True
                         t.EnsureTabInView()
                         Return
@@ -899,8 +899,8 @@ Public Class frmMain
             Else
                 ' Otherwise go to the selected page
                 '  Just replace this tabs content
-                Dim currentTab As CustomBrowser = CType(UltraTabControl1.SelectedTab.Tag, CustomBrowser)
-                currentTab.Navigate(URL)
+                Dim currentBrowser As CustomBrowser = CType(UltraTabControl1.SelectedTab.Tag, CustomBrowser)
+                currentBrowser.Navigate(URL)
                 If strTabIcon <> "" Then
                     UltraTabControl1.BeginUpdate()
                     UltraTabControl1.SelectedTab.Appearance.Image = Image.FromFile(strTabIcon)
@@ -939,7 +939,7 @@ Public Class frmMain
     Public Sub RefreshNavigationButtons()
         If TypeOf UltraTabControl1.SelectedTab.Tag Is CustomBrowser Then
             Dim b As CustomBrowser = UltraTabControl1.SelectedTab.Tag
-            If b.Url IsNot Nothing Then ToolStripComboBox1.Text = b.Url.AbsoluteUri.ToString
+            If b.Url IsNot Nothing Then ToolStripComboBox1.Text = b.Url.AbsoluteUri
             bBack.Enabled = b.CanGoBack
             bForward.Enabled = b.CanGoForward
             BackToolStripMenuItem.Enabled = b.CanGoBack
@@ -992,7 +992,7 @@ Public Class frmMain
         End Sub
         Private Sub DocCompleted() Handles Me.DocumentCompleted
             Dim MyTab As UltraTab = CType(Me.Tag, UltraTab)
-            If DocumentTitle.ToString.Trim = "" Then
+            If DocumentTitle.Trim = "" Then
                 MyTab.Text = "Untitled"
                 MyTab.ToolTipText = "Untitled (" & Url.AbsoluteUri & ")"
             Else
@@ -1023,7 +1023,6 @@ Public Class frmMain
                 Dim browserhistory As New INIReader(Directory.GetCurrentDirectory & "\browserhistory.ini")
                 ' A missing Total key counts as 1, so the first address ever stored goes to URL1.
                 Dim iTotal As Integer = browserhistory.ReadInteger("TotalURLs", "Total", 1)
-                Dim iTemp As Integer = 1
                 ' Total starts at 1 and wraps back to 1 on reaching 20, so only keys URL1 to URL19
                 ' are ever written. The twentieth new address overwrites URL1, so after a wrap the
                 ' key order no longer follows visiting order.

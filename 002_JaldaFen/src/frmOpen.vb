@@ -41,7 +41,7 @@ Public Class frmOpen
         ' cancelling leaves the box unchanged.
         If OpenFileDlg.FileName <> "" Then
             ' Setting Text raises TextChanged, which enables OK.
-            ComboBox1.Text = OpenFileDlg.FileName.ToString
+            ComboBox1.Text = OpenFileDlg.FileName
         End If
 
     End Sub
