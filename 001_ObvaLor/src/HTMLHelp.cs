@@ -180,12 +180,12 @@ namespace ObvaLor {
                     nodes.AddFirst(doc);
                     while (nodes.Count > 0) {
                         //Get and remove the first node
-                        XmlNode xdoc = nodes.First.Value;
+                        XmlNode xmlNode = nodes.First.Value;
                         nodes.RemoveFirst();
-                        if (!xdoc.HasChildNodes && xdoc.InnerText != null && xdoc.InnerText.Length > 0) {
-                            IndexText(xdoc.InnerText, node);
+                        if (!xmlNode.HasChildNodes && xmlNode.InnerText != null && xmlNode.InnerText.Length > 0) {
+                            IndexText(xmlNode.InnerText, node);
                         }
-                        foreach (XmlNode child in xdoc.ChildNodes) {
+                        foreach (XmlNode child in xmlNode.ChildNodes) {
                             nodes.AddLast(child);
                         }
                     }
@@ -205,16 +205,16 @@ namespace ObvaLor {
                     continue;
                 }
                 //Find the list for this word
-                LinkedList<IndexEntry> entry;
-                _index.TryGetValue(word, out entry);
-                if (entry == null) {
+                LinkedList<IndexEntry> entries;
+                _index.TryGetValue(word, out entries);
+                if (entries == null) {
                     //Make one if its not there
-                    entry = new LinkedList<IndexEntry>();
-                    _index[word] = entry;
+                    entries = new LinkedList<IndexEntry>();
+                    _index[word] = entries;
                 }
                 //Check if this node is on the list
                 IndexEntry indexEntry = null;
-                foreach (IndexEntry cEntry in entry) {
+                foreach (IndexEntry cEntry in entries) {
                     if (cEntry.Node == node) {
                         indexEntry = cEntry;
                         break;
@@ -225,7 +225,7 @@ namespace ObvaLor {
                     indexEntry = new IndexEntry();
                     indexEntry.Node = node;
                     indexEntry.Count = 0;
-                    entry.AddLast(indexEntry);
+                    entries.AddLast(indexEntry);
                 }
                 //Increment the number of times the word appears on the node
                 indexEntry.Count++;
